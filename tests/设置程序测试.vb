@@ -22,12 +22,12 @@ Public Class 设置程序测试
     Private Sub 打开窗口(ByVal 下载开关 As String, ByVal 下载路径 As String, ByVal 循环路径 As String, ByVal 类别 As String)
         写入设置(程序目录, 下载开关, 下载路径, 循环路径, 类别 & "<Class Name=""旧分类"" Checked=""False"" />")
         窗口.Show()
-        Assert.True(等待(Function() 窗口.Group类别.Controls.Count > 0 AndAlso 分类已更新()))
+        Assert.True(等待(Function() 窗口.Group类别.Controls.Count > 0 AndAlso 分类已更新(程序目录)))
     End Sub
 
-    Private Function 分类已更新() As Boolean
+    Private Function 分类已更新(ByVal 目录 As String) As Boolean
         Try
-            Return 读取设置(程序目录).SelectNodes("//Class[@Name='旧分类']").Count = 0
+            Return 读取设置(目录).SelectNodes("//Class[@Name='旧分类']").Count = 0
         Catch ex As Xml.XmlException
             Return False
         End Try
@@ -40,7 +40,7 @@ Public Class 设置程序测试
         写入图片(Path.Combine(目录, "Show.bmp"))
         Dim 进程 As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(目录, "桌面壁纸更换设置.exe") & """") With {.UseShellExecute = False})
         Try
-            Assert.True(等待(Function() File.Exists(Path.Combine(目录, "ShowOri.bmp")) AndAlso File.ReadAllText(Path.Combine(目录, "Setting.xml")).Contains("风景")))
+            Assert.True(等待(Function() File.Exists(Path.Combine(目录, "ShowOri.bmp")) AndAlso 分类已更新(目录)))
             Assert.False(进程.HasExited)
         Finally
             进程.Kill()
