@@ -53,17 +53,47 @@ Public Class 安装向导测试
         Assert.Contains(Application.OpenForms.Cast(Of Form), Function(窗口) TypeOf 窗口 Is 向导.已完成)
     End Sub
 
+    ' The wizard as a process of its own, started as the program starts; each 注册 entry waits for the
+    ' regsvr32 in its working folder, which sleeps, so the install is still running when 取消 is pressed.
     <Fact>
-    Public Sub I2_取消时问过再退出()
-        Dim 进度 As New 向导.进度
-        Dim 其他窗口 As New Form
-        其他窗口.Show()
-        Dim 取消 As Action = Sub() 私有方法(GetType(向导.进度), "Button取消_Click").Invoke(进度, {Nothing, EventArgs.Empty})
-        Assert.Equal("确定要退出安装程序？", 回答消息框(取消, DialogResult.Cancel))
-        Assert.False(其他窗口.IsDisposed)
-        回答消息框(取消, DialogResult.OK)
-        Assert.True(其他窗口.IsDisposed)
+    Public Sub I2_安装中取消时问过再退出()
+        Dim 目录 As String = 临时目录()
+        Dim 目标 As String = 临时目录()
+        Directory.CreateDirectory(Path.Combine(目录, "Inc", "Files"))
+        File.WriteAllText(Path.Combine(目录, "Inc", "Files", "a.txt"), "a")
+        File.WriteAllText(Path.Combine(目录, "Inc", "布署脚本.stp"), "<布署脚本><文件列表>" & String.Concat(Enumerable.Range(1, 30).Select(Function(i) "<文件 类型=""注册"" 本地文件地址=""a.txt"" 目标文件地址=""" & 目标 & "\" & i & """ />")) & "</文件列表></布署脚本>")
+        File.WriteAllText(Path.Combine(目录, "regsvr32"), "#!/bin/sh" & vbLf & "sleep 0.1" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(目录, "regsvr32") & """").WaitForExit()
+        Dim 向导程序 As String = Path.Combine(目录, Path.GetFileName(GetType(向导.进度).Assembly.Location))
+        File.Copy(GetType(向导.进度).Assembly.Location, 向导程序)
+        Dim 进程 As Process = Process.Start(New ProcessStartInfo("mono", """" & 向导程序 & """") With {.UseShellExecute = False, .WorkingDirectory = 目录})
+        Try
+            For Each 名称 As String In {"取消", "Cancel", "取消", "OK"}
+                点击(名称)
+            Next
+            Assert.True(进程.WaitForExit(30000))
+            Assert.Equal(0, 进程.ExitCode)
+        Finally
+            If Not 进程.HasExited Then 进程.Kill()
+        End Try
     End Sub
+
+    ' Under Xvfb each control is a window named by its text; xdotool presses it.
+    Private Sub 点击(ByVal 名称 As String)
+        Dim 编号 As String = Nothing
+        Assert.True(等待(Function()
+                           编号 = xdotool("search --name .").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(w) xdotool("getwindowname " & w).Trim = 名称)
+                           Return 编号 IsNot Nothing
+                       End Function), 名称)
+        xdotool("mousemove --window " & 编号 & " 5 5 click 1")
+    End Sub
+
+    Private Function xdotool(ByVal 参数 As String) As String
+        Dim 进程 As Process = Process.Start(New ProcessStartInfo("xdotool", 参数) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        Dim 输出 As String = 进程.StandardOutput.ReadToEnd()
+        进程.WaitForExit()
+        Return 输出
+    End Function
 
     <Fact>
     Public Sub I3_完成关闭已完成页()

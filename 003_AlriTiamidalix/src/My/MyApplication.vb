@@ -14,6 +14,14 @@ Namespace My
 
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = New 进度
+            ' 取消's Application.Exit closes 进度 while its install loop runs; under Mono that loop's
+            ' DoEvents takes the quit message, so the wizard would go on. End in FormClosing hangs
+            ' (Application.Exit still holds its forms), so the wizard ends when the loop is idle again.
+            AddHandler Me.MainForm.FormClosing, Sub(sender As Object, e As FormClosingEventArgs)
+                                                   If e.CloseReason = CloseReason.ApplicationExitCall Then
+                                                       AddHandler Windows.Forms.Application.Idle, Sub() End
+                                                   End If
+                                               End Sub
         End Sub
     End Class
 End Namespace
