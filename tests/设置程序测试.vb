@@ -51,6 +51,22 @@ Public Class 设置程序测试
         Assert.Equal(My.User.Name, My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\AutoPic", "User", ""))
     End Sub
 
+    ' The category list is asked for in the background; without the web service the window stays.
+    <Fact>
+    Public Sub S1_网络服务不通时窗口照常打开()
+        Dim 目录 As String = 复制设置程序(网络服务.地址)
+        写入设置(目录, "0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""True"" />")
+        网络服务.Dispose()
+        Dim 进程 As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(目录, "桌面壁纸更换设置.exe") & """") With {.UseShellExecute = False})
+        Try
+            Assert.True(等待(Function() File.ReadAllText(Path.Combine(目录, "Setting.xml")).Contains(My.User.Name)))
+            Threading.Thread.Sleep(3000)
+            Assert.False(进程.HasExited)
+        Finally
+            If Not 进程.HasExited Then 进程.Kill()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub S1_窗口显示设置()
         打开窗口("1", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""False"" /><Class Name=""动漫"" Checked=""True"" />")
@@ -76,7 +92,7 @@ Public Class 设置程序测试
     <Fact>
     Public Sub S3_浏览取所选文件的文件夹()
         Dim 图片 As String = 写入图片(Path.Combine(临时目录(), "选中", "x.bmp"))
-        打开窗口("0", "{APP}\Download\", "{APP}\Cycle", "")
+        打开窗口("0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""True"" />")
         For Each 按钮 As Button In {窗口.Button浏览, 窗口.Button浏览存储路径}
             Dim 定时器 As New Timer With {.Interval = 200}
             AddHandler 定时器.Tick, Sub()
@@ -90,7 +106,11 @@ Public Class 设置程序测试
             定时器.Dispose()
         Next
         Assert.Equal(Path.GetDirectoryName(图片), 窗口.TextFolder.Text)
-        Assert.Equal(Path.GetDirectoryName(图片), 窗口.Text存储路径.Text)
+        Assert.Equal(Path.GetDirectoryName(图片) & "\", 窗口.Text存储路径.Text)
+        ' Saved, the chosen folder holds the category folders that the downloads go into.
+        窗口.Button保存设置.PerformClick()
+        窗口.Button立即更换.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(图片), "风景", "a.bmp")))
     End Sub
 
     <Fact>
@@ -138,6 +158,19 @@ Public Class 设置程序测试
         窗口.Button立即更换.PerformClick()
         Assert.Empty(Directory.GetFileSystemEntries(下载目录))
         Assert.Equal("", 读取壁纸记录())
+    End Sub
+
+    ' 坏's one picture is a link to nothing, so the web service names it and 下载壁纸 fails.
+    <Fact>
+    Public Sub S5_下载失败时不写文件也不设置()
+        Directory.CreateDirectory(Path.Combine(网络服务.图片目录, "坏"))
+        Process.Start("ln", "-s /不存在.bmp """ & Path.Combine(网络服务.图片目录, "坏", "a.bmp") & """").WaitForExit()
+        Dim 下载目录 As String = 临时目录()
+        打开窗口("0", 下载目录 & "/", "", "<Class Name=""坏"" Checked=""True"" />")
+        窗口.Button立即更换.PerformClick()
+        Assert.Empty(Directory.GetFiles(Path.Combine(下载目录, "坏")))
+        Assert.Equal("", 读取壁纸记录())
+        Assert.True(窗口.Button立即更换.Enabled)
     End Sub
 
     <Fact>

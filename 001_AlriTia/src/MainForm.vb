@@ -170,24 +170,28 @@ Partial Public Class MainForm
         End Try
     End Sub
     Private Sub 下载分类列表()
-        Dim s As String() = Modu.网络服务.获取分类列表()
-        Dim doc As New System.Xml.XmlDocument
-        doc.Load(My.Application.Info.DirectoryPath & "\Setting.xml")
-        Dim n的Classes As Xml.XmlElement = doc.DocumentElement.GetElementsByTagName("Classes")(0)
-        ' The old list is cloned before it is cleared, so checked states carry over. A category
-        ' that was not in the old list defaults to "False".
-        Dim n的备份 As System.Xml.XmlElement = n的Classes.Clone
+        Try
+            Dim s As String() = Modu.网络服务.获取分类列表()
+            Dim doc As New System.Xml.XmlDocument
+            doc.Load(My.Application.Info.DirectoryPath & "\Setting.xml")
+            Dim n的Classes As Xml.XmlElement = doc.DocumentElement.GetElementsByTagName("Classes")(0)
+            ' The old list is cloned before it is cleared, so checked states carry over. A category
+            ' that was not in the old list defaults to "False".
+            Dim n的备份 As System.Xml.XmlElement = n的Classes.Clone
 
-        n的Classes.RemoveAll()
+            n的Classes.RemoveAll()
 
-        For Each x In s
-            ' 写入XML文档
-            Dim xe As Xml.XmlElement = n的Classes.AppendChild(doc.CreateElement("Class"))
-            xe.Attributes.Append(doc.CreateAttribute("Name")).Value = x.Trim
-            xe.Attributes.Append(doc.CreateAttribute("Checked")).Value = 查找指定Class的选择状态(n的备份, x.Trim)
-        Next
+            For Each x In s
+                ' 写入XML文档
+                Dim xe As Xml.XmlElement = n的Classes.AppendChild(doc.CreateElement("Class"))
+                xe.Attributes.Append(doc.CreateAttribute("Name")).Value = x.Trim
+                xe.Attributes.Append(doc.CreateAttribute("Checked")).Value = 查找指定Class的选择状态(n的备份, x.Trim)
+            Next
 
-        doc.Save(My.Application.Info.DirectoryPath & "\Setting.xml")
+            doc.Save(My.Application.Info.DirectoryPath & "\Setting.xml")
+        Catch ex As Exception
+
+        End Try
 
     End Sub
     Private Sub Text小时数_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
@@ -208,7 +212,8 @@ Partial Public Class MainForm
     Private Sub Button浏览存储路径_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button浏览存储路径.Click
         If Me.OpenDlg.ShowDialog = Windows.Forms.DialogResult.OK AndAlso Me.OpenDlg.FileName <> "" Then
             '允许选择的文件夹中有图片库定义文件 在创建壁纸更换时进行检测
-            Me.Text存储路径.Text = 取文件夹(Me.OpenDlg.FileName)
+            ' The category name is appended to DownloadPath, so it ends with a separator.
+            Me.Text存储路径.Text = 取文件夹(Me.OpenDlg.FileName) & "\"
         End If
     End Sub
     Private Function 取文件夹(ByVal p As String) As String
@@ -292,7 +297,8 @@ Partial Public Class MainForm
             Next
 
             Randomize()
-            换出的壁纸 = cs(CInt(Rnd() * (cs.Count - 1)))
+            ' Local mode takes no category, so none ticked leaves the name empty.
+            If cs.Count > 0 Then 换出的壁纸 = cs(Int(Rnd() * cs.Count))
 
             If Me.Option网上下载.Checked Then
                 '下载联网壁纸
@@ -348,10 +354,15 @@ Partial Public Class MainForm
                     Me.Button立即更换.Text = "立即更换一张壁纸"
                     Me.Button立即更换.Enabled = True
 
+                    ' 下载线程 leaves 下载的数据 Nothing when the download failed.
+                    If 下载的数据 Is Nothing Then
+                        Exit Sub
+                    End If
+
                     ' FileMode.Create overwrites any partial file with the same name.
-                    Dim f As New FileStream(s终结路径, FileMode.Create)
-                    f.Write(下载的数据, 0, 下载的数据.Length)
-                    f.Close()
+                    Using f As New FileStream(s终结路径, FileMode.Create)
+                        f.Write(下载的数据, 0, 下载的数据.Length)
+                    End Using
 
                 End If
                 '下载过的图片可能是非bmp的，无论如何都要转成bmp
@@ -360,11 +371,12 @@ Partial Public Class MainForm
                         '不是bmp的
                         d = My.Application.Info.DirectoryPath & "\Show.bmp"
 
-                        Dim b As New System.Drawing.Bitmap(s终结路径)
-                        b.Save(d, System.Drawing.Imaging.ImageFormat.Bmp)
                         ' The Bitmap locks its source file until it is disposed.
-                        b.Dispose()
+                        Using b As New System.Drawing.Bitmap(s终结路径)
+                            b.Save(d, System.Drawing.Imaging.ImageFormat.Bmp)
+                        End Using
                     Catch ex As Exception
+                        Exit Sub
 
                     End Try
                 Else
@@ -380,8 +392,8 @@ Partial Public Class MainForm
                     End If
                 Next
 
-                ' Only one level of subfolders is scanned. Every non-.db file is taken, and images
-                ' that cannot be converted fall through to the previous Show.bmp.
+                ' Only one level of subfolders is scanned. Every non-.db file is taken, and an image
+                ' that cannot be converted changes nothing.
                 For Each 子文件夹 As String In Directory.GetDirectories(s文件夹)
                     For Each s In Directory.GetFiles(子文件夹)
                         If Not s.ToLower.EndsWith(".db") Then
@@ -391,17 +403,18 @@ Partial Public Class MainForm
                 Next
 
                 Randomize()
-                Dim r换出的文件夹 As String = ls壁纸库(CInt(Rnd() * (ls壁纸库.Count - 1)))
+                Dim r换出的文件夹 As String = ls壁纸库(Int(Rnd() * ls壁纸库.Count))
 
                 If Not r换出的文件夹.ToLower.EndsWith(".bmp") Then
                     Try
                         '不是bmp的
                         d = My.Application.Info.DirectoryPath & "\Show.bmp"
 
-                        Dim b As New System.Drawing.Bitmap(r换出的文件夹)
-                        b.Save(d, System.Drawing.Imaging.ImageFormat.Bmp)
-                        b.Dispose()
+                        Using b As New System.Drawing.Bitmap(r换出的文件夹)
+                            b.Save(d, System.Drawing.Imaging.ImageFormat.Bmp)
+                        End Using
                     Catch ex As Exception
+                        Exit Sub
 
                     End Try
                 Else
@@ -428,7 +441,11 @@ Partial Public Class MainForm
 
     End Sub
     Private Sub 下载线程(ByVal 相对路径 As String)
-        下载的数据 = Modu.网络服务.下载壁纸(相对路径)
+        Try
+            下载的数据 = Modu.网络服务.下载壁纸(相对路径)
+        Catch ex As Exception
+            下载的数据 = Nothing
+        End Try
         正在下载 = False
 
     End Sub
