@@ -50,7 +50,21 @@ Public Class 安装向导测试
         Dim 链接 As Process = Process.Start(New ProcessStartInfo("readlink", """" & Path.Combine(安装路径, "快捷方式", "a.lnk") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Equal(Path.Combine(安装路径, "程序", "a.exe"), 链接.StandardOutput.ReadToEnd.Trim)
         Assert.Equal(100, 进度.Progress.Value)
-        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(窗口) TypeOf 窗口 Is 向导.已完成)
+        Assert.Equal("桌面壁纸自动更换软件已安装完成。", Application.OpenForms.OfType(Of 向导.已完成).Single.Label说明.Text)
+    End Sub
+
+    ' A file the package lacks, to copy or to install as a service: the finish page does not say done.
+    <Theory>
+    <InlineData("复制")>
+    <InlineData("服务")>
+    Public Sub I1_缺少文件时完成页报告未完成(ByVal 类型 As String)
+        File.WriteAllText(Path.Combine(安装包, "布署脚本.stp"), "<布署脚本><文件列表><文件 类型=""" & 类型 & """ 本地文件地址=""缺少.exe"" 目标文件地址=""$ApplicationPath$\缺少.exe"" /></文件列表></布署脚本>")
+        Dim 进度 As New 向导.进度
+        进度.Show()
+        Assert.True(等待(Function() 进度.IsDisposed))
+        Dim 说明 As String = Application.OpenForms.OfType(Of 向导.已完成).Single.Label说明.Text
+        Assert.StartsWith("桌面壁纸自动更换软件未能安装完成：", 说明)
+        Assert.Contains("缺少.exe", 说明)
     End Sub
 
     ' The wizard as a process of its own, started as the program starts; each 注册 entry waits for the

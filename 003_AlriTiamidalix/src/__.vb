@@ -58,11 +58,15 @@ Public Class 进度
                         End If
                         CreateLink(快捷方式路径, 源文件, 目标)
                     Else
-                        ' The catch below swallows this, so an unknown type skips the entry and
-                        ' setup continues.
+                        ' The last catch below swallows this, so an unknown type skips the entry
+                        ' and setup continues.
                         Throw New Exception("文件类型错误！")
                     End If
                 End If
+            Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
+                ' A file or folder that could not be made, or regsvr32 not found: the finish page
+                ' says so.
+                已完成.Label说明.Text = "桌面壁纸自动更换软件未能安装完成：" & vbNewLine & ex.Message
             Catch ex As Exception
             End Try
             ' Percentage of entries processed, e.g. entry 0 of 4 gives Int(100 * 1 / 4) = 25, and
@@ -86,6 +90,7 @@ Public Class 进度
                     Shell("""" & My.Application.Info.DirectoryPath & "\installutil.exe"" """ & Files(i).目标位置 & """", AppWinStyle.MinimizedFocus)
                 End If
             Catch ex As Exception
+                已完成.Label说明.Text = "桌面壁纸自动更换软件未能安装完成：" & vbNewLine & ex.Message
             End Try
             Progress.Value = Int(100 * (i + 1) / Files.Count)
             Application.DoEvents()
