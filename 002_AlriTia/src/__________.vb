@@ -199,7 +199,8 @@ Public Class 桌面壁纸自动更换服务
                     End If
                 Next
                 Randomize()
-                选中的风格 = 风格集合.Item(Round((风格集合.Count - 1) * Rnd()))
+                '本地图片库不需要风格，未选中风格时为空
+                If 风格集合.Count > 0 Then 选中的风格 = 风格集合.Item(Int(风格集合.Count * Rnd()))
                 '找出当前用户注册表根
                 当前用户注册表根 = 查找当前用户注册表根(设置文档.DocumentElement.GetAttribute("CurrentUser"))
                 If (设置文档.DocumentElement.GetAttribute("DownloadSwitch") = "0") Then
@@ -227,9 +228,9 @@ Public Class 桌面壁纸自动更换服务
                         图片路径 = 工作目录 & 选中的风格 & "\" & 文件名称
                         If Not File.Exists(图片路径) Then
                             Dim 图片内容() As Byte = 网络服务.下载壁纸(Url)
-                            Dim 写入文件 As New FileStream(图片路径, FileMode.Create)
-                            写入文件.Write(图片内容, 0, 图片内容.Length)
-                            写入文件.Close()
+                            Using 写入文件 As New FileStream(图片路径, FileMode.Create)
+                                写入文件.Write(图片内容, 0, 图片内容.Length)
+                            End Using
                         End If
                         下载成功 = True
                     Catch ex As Exception
@@ -266,7 +267,7 @@ Public Class 桌面壁纸自动更换服务
                     Next
                     '随机选择一张壁纸
                     Randomize()
-                    Dim 文件全名 As String = 壁纸名称集合.Item(Round((壁纸名称集合.Count - 1) * Rnd()))
+                    Dim 文件全名 As String = 壁纸名称集合.Item(Int(壁纸名称集合.Count * Rnd()))
                     设置壁纸(文件全名)
                     '更新时间---------------------------------
                     设置文档.DocumentElement.Attributes.GetNamedItem("LastChangeTime").Value = Now.ToString
@@ -308,10 +309,12 @@ Public Class 桌面壁纸自动更换服务
             If Not 文件全名.ToLower.EndsWith(".bmp") Then
                 Try
                     正式文件 = 运行目录 & "\Show.bmp"
-                    Dim BBB As New Bitmap(文件全名)
-                    BBB.Save(正式文件, System.Drawing.Imaging.ImageFormat.Bmp)
-                    BBB.Dispose()
+                    Using BBB As New Bitmap(文件全名)
+                        BBB.Save(正式文件, System.Drawing.Imaging.ImageFormat.Bmp)
+                    End Using
                 Catch ex As Exception
+                    '转换失败则不换壁纸
+                    Exit Sub
                 End Try
             Else
                 正式文件 = 文件全名
