@@ -137,13 +137,12 @@ Partial Public Class MainForm
             ' category list.
             Me.Check开关.Checked = Boolean.Parse(x.DocumentElement.GetAttribute("Start"))
 
-            Dim y As Integer = SPI_SETDESKWALLPAPER
+            Dim y As Integer = 20
             For Each xe As Xml.XmlElement In x.DocumentElement.GetElementsByTagName("Classes")(0)
                 Try
-                    ' Left reuses SPI_SETDESKWALLPAPER (&H14 = 20) as a pixel offset. Boxes stack
-                    ' 23 pixels apart, so the tops are 20, 43, 66 and so on. A class with an
-                    ' unparsable Checked value is skipped and leaves no gap.
-                    Me.Group类别.Controls.Add(New CheckBox With {.Left = SPI_SETDESKWALLPAPER, .Top = y, .Height = 18, .TextAlign = ContentAlignment.MiddleLeft, .CheckAlign = ContentAlignment.MiddleLeft, .Text = xe.GetAttribute("Name"), .Checked = Boolean.Parse(xe.GetAttribute("Checked"))})
+                    ' Boxes stack 23 pixels apart, so the tops are 20, 43, 66 and so on. A class
+                    ' with an unparsable Checked value is skipped and leaves no gap.
+                    Me.Group类别.Controls.Add(New CheckBox With {.Left = 20, .Top = y, .Height = 18, .TextAlign = ContentAlignment.MiddleLeft, .CheckAlign = ContentAlignment.MiddleLeft, .Text = xe.GetAttribute("Name"), .Checked = Boolean.Parse(xe.GetAttribute("Checked"))})
                     y += 23
                 Catch ex As Exception
 
@@ -152,8 +151,8 @@ Partial Public Class MainForm
             ' This thread reloads and rewrites Setting.xml on its own. The check boxes were
             ' already built from the old list, so new categories appear the next time the window
             ' opens.
-            Dim t3 As New System.Threading.Thread(AddressOf 下载分类列表)
-            t3.Start()
+            Dim 分类列表线程 As New System.Threading.Thread(AddressOf 下载分类列表)
+            分类列表线程.Start()
         Catch ex As Exception
 
         End Try
@@ -242,16 +241,14 @@ Partial Public Class MainForm
             '至少选择了一种图片类别  
 
 
-            Dim 至少选择了一种图片类别 As Boolean = True
-            ' The flag starts True and becomes False at the first checked box. False therefore
-            ' means at least one category is selected.
+            Dim 未选择图片类别 As Boolean = True
             For Each cb As CheckBox In Me.Group类别.Controls
                 If cb.Checked Then
-                    至少选择了一种图片类别 = False
+                    未选择图片类别 = False
                     Exit For
                 End If
             Next
-            If 至少选择了一种图片类别 = False Then
+            If 未选择图片类别 = False Then
                 Dim x As New Xml.XmlDocument
                 x.Load(My.Application.Info.DirectoryPath & "\Setting.xml")
                 x.DocumentElement.Attributes("Start").Value = IIf(Me.Check开关.Checked, "True", "False")
@@ -285,7 +282,7 @@ Partial Public Class MainForm
     Private Sub Button立即更换_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button立即更换.Click
         Try
             Dim d As String = ""
-            Dim 换出的壁纸 As String = ""
+            Dim 换出的类别 As String = ""
             Dim cs As New Collection(Of String)
             Dim doc As New Xml.XmlDocument
             doc.Load(My.Application.Info.DirectoryPath & "\Setting.xml")
@@ -298,7 +295,7 @@ Partial Public Class MainForm
 
             Randomize()
             ' Local mode takes no category, so none ticked leaves the name empty.
-            If cs.Count > 0 Then 换出的壁纸 = cs(Int(Rnd() * cs.Count))
+            If cs.Count > 0 Then 换出的类别 = cs(Int(Rnd() * cs.Count))
 
             If Me.Option网上下载.Checked Then
                 '下载联网壁纸
@@ -307,7 +304,7 @@ Partial Public Class MainForm
 
                 ' The category name is joined into a path, so separators, "." and ".." are
                 ' rejected to keep it a single folder name.
-                If Not 是单个文件名(换出的壁纸) Then
+                If Not 是单个文件名(换出的类别) Then
                     Exit Sub
                 End If
 
@@ -317,12 +314,12 @@ Partial Public Class MainForm
 
                 ' The name is appended with no separator, so DownloadPath must already end with
                 ' one.
-                If Not Directory.Exists(sPath & 换出的壁纸) Then
-                    Directory.CreateDirectory(sPath & 换出的壁纸)
+                If Not Directory.Exists(sPath & 换出的类别) Then
+                    Directory.CreateDirectory(sPath & 换出的类别)
                 End If
 
                 '随机获取了一张
-                Dim s壁纸URL As String = Modu.网络服务.随机获取一张壁纸(换出的壁纸, "", "")
+                Dim s壁纸URL As String = Modu.网络服务.随机获取一张壁纸(换出的类别, "", "")
                 '文件名
                 Dim s壁纸名称 As String = 获取文件名称(s壁纸URL)
                 ' The downloaded name is checked the same way before it becomes part of the target
@@ -331,7 +328,7 @@ Partial Public Class MainForm
                     Exit Sub
                 End If
 
-                Dim s终结路径 As String = sPath & 换出的壁纸 & "\" & s壁纸名称
+                Dim s终结路径 As String = sPath & 换出的类别 & "\" & s壁纸名称
 
                 '如果文件已下载，则跳过
                 If Not File.Exists(s终结路径) Then
@@ -403,14 +400,14 @@ Partial Public Class MainForm
                 Next
 
                 Randomize()
-                Dim r换出的文件夹 As String = ls壁纸库(Int(Rnd() * ls壁纸库.Count))
+                Dim 换出的文件 As String = ls壁纸库(Int(Rnd() * ls壁纸库.Count))
 
-                If Not r换出的文件夹.ToLower.EndsWith(".bmp") Then
+                If Not 换出的文件.ToLower.EndsWith(".bmp") Then
                     Try
                         '不是bmp的
                         d = My.Application.Info.DirectoryPath & "\Show.bmp"
 
-                        Using b As New System.Drawing.Bitmap(r换出的文件夹)
+                        Using b As New System.Drawing.Bitmap(换出的文件)
                             b.Save(d, System.Drawing.Imaging.ImageFormat.Bmp)
                         End Using
                     Catch ex As Exception
@@ -418,7 +415,7 @@ Partial Public Class MainForm
 
                     End Try
                 Else
-                    d = r换出的文件夹
+                    d = 换出的文件
                 End If
             End If
 
