@@ -188,19 +188,19 @@ Public Class 桌面壁纸自动更换服务
             设置文档.Load(运行目录 & "\Setting.xml")
             初始化结果 = Boolean.Parse(设置文档.DocumentElement.GetAttribute("Start"))
             If 初始化结果 Then
-                '试图从设置中找到选中的风格类型
-                '随机选择某种风格
-                Dim 风格集合 As New Collection(Of String)
-                Dim 选中的风格 As String = ""
-                Dim 风格节点 As XmlElement
-                For Each 风格节点 In 设置文档.DocumentElement.GetElementsByTagName("Classes")(0).ChildNodes
-                    If 风格节点.GetAttribute("Checked") = "True" Then
-                        风格集合.Add(风格节点.GetAttribute("Name"))
+                '试图从设置中找到选中的类别
+                '随机选择某种类别
+                Dim 类别集合 As New Collection(Of String)
+                Dim 选中的类别 As String = ""
+                Dim 类别节点 As XmlElement
+                For Each 类别节点 In 设置文档.DocumentElement.GetElementsByTagName("Classes")(0).ChildNodes
+                    If 类别节点.GetAttribute("Checked") = "True" Then
+                        类别集合.Add(类别节点.GetAttribute("Name"))
                     End If
                 Next
                 Randomize()
-                '本地图片库不需要风格，未选中风格时为空
-                If 风格集合.Count > 0 Then 选中的风格 = 风格集合.Item(Int(风格集合.Count * Rnd()))
+                '本地图片库不需要类别，未选中类别时为空
+                If 类别集合.Count > 0 Then 选中的类别 = 类别集合.Item(Int(类别集合.Count * Rnd()))
                 '找出当前用户注册表根
                 当前用户注册表根 = 查找当前用户注册表根(设置文档.DocumentElement.GetAttribute("CurrentUser"))
                 If (设置文档.DocumentElement.GetAttribute("DownloadSwitch") = "0") Then
@@ -215,17 +215,17 @@ Public Class 桌面壁纸自动更换服务
                     If Not Directory.Exists(工作目录) Then
                         Directory.CreateDirectory(工作目录)
                     End If
-                    '工作风格目录
-                    If Not Directory.Exists(工作目录 & 选中的风格) Then
-                        Directory.CreateDirectory(工作目录 & 选中的风格)
+                    '工作类别目录
+                    If Not Directory.Exists(工作目录 & 选中的类别) Then
+                        Directory.CreateDirectory(工作目录 & 选中的类别)
                     End If
                     '下载图片
                     Dim 图片路径 As String = ""
                     Dim 下载成功 As Boolean = False
                     Try
-                        Dim Url As String = 网络服务.随机获取一张壁纸(选中的风格, "", "")
+                        Dim Url As String = 网络服务.随机获取一张壁纸(选中的类别, "", "")
                         Dim 文件名称 As String = 获取文件名称(Url)
-                        图片路径 = 工作目录 & 选中的风格 & "\" & 文件名称
+                        图片路径 = 工作目录 & 选中的类别 & "\" & 文件名称
                         If Not File.Exists(图片路径) Then
                             Dim 图片内容() As Byte = 网络服务.下载壁纸(Url)
                             Using 写入文件 As New FileStream(图片路径, FileMode.Create)
@@ -309,8 +309,8 @@ Public Class 桌面壁纸自动更换服务
             If Not 文件全名.ToLower.EndsWith(".bmp") Then
                 Try
                     正式文件 = 运行目录 & "\Show.bmp"
-                    Using BBB As New Bitmap(文件全名)
-                        BBB.Save(正式文件, System.Drawing.Imaging.ImageFormat.Bmp)
+                    Using 位图 As New Bitmap(文件全名)
+                        位图.Save(正式文件, System.Drawing.Imaging.ImageFormat.Bmp)
                     End Using
                 Catch ex As Exception
                     '转换失败则不换壁纸
