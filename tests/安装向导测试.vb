@@ -25,6 +25,8 @@ Public Class 安装向导测试
         For Each 窗口 As Form In Application.OpenForms.Cast(Of Form).ToArray
             窗口.Dispose()
         Next
+        ' Lets the disposed forms' windows go from the display, where 点击 looks for buttons by name.
+        Application.DoEvents()
     End Sub
 
     <Fact>
