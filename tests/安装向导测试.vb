@@ -1,6 +1,6 @@
 Imports 向导 = AlriTia.midalix.浏览器.聚星飞华浏览器安装向导
 
-' Jobs I1-I3 of the setup wizard, through 进度 as the program joins it.
+' The setup wizard's jobs, through 进度 as the program joins it.
 Public Class 安装向导测试
     Implements IDisposable
 
@@ -30,7 +30,7 @@ Public Class 安装向导测试
     End Sub
 
     <Fact>
-    Public Sub I1_按布署脚本安装()
+    Public Sub 按布署脚本安装()
         File.WriteAllText(Path.Combine(安装包, "布署脚本.stp"), "<布署脚本><文件列表>" &
             "<文件 类型=""复制"" 本地文件地址=""a.exe"" 目标文件地址=""$ApplicationPath$\程序\a.exe"" />" &
             "<文件 类型=""注册"" 本地文件地址=""b.dll"" 目标文件地址=""$ApplicationPath$\b.dll"" />" &
@@ -59,7 +59,7 @@ Public Class 安装向导测试
     <Theory>
     <InlineData("复制")>
     <InlineData("服务")>
-    Public Sub I1_缺少文件时完成页报告未完成(ByVal 类型 As String)
+    Public Sub 缺少文件时完成页报告未完成(ByVal 类型 As String)
         File.WriteAllText(Path.Combine(安装包, "布署脚本.stp"), "<布署脚本><文件列表><文件 类型=""" & 类型 & """ 本地文件地址=""缺少.exe"" 目标文件地址=""$ApplicationPath$\缺少.exe"" /></文件列表></布署脚本>")
         Dim 进度 As New 向导.进度
         进度.Show()
@@ -72,7 +72,7 @@ Public Class 安装向导测试
     ' The wizard as a process of its own, started as the program starts; each 注册 entry waits for the
     ' regsvr32 in its working folder, which sleeps, so the install is still running when 取消 is pressed.
     <Fact>
-    Public Sub I2_安装中取消时问过再退出()
+    Public Sub 安装中取消时问过再退出()
         Dim 目录 As String = 临时目录()
         Dim 目标 As String = 临时目录()
         Directory.CreateDirectory(Path.Combine(目录, "Inc", "Files"))
@@ -112,7 +112,7 @@ Public Class 安装向导测试
     End Function
 
     <Fact>
-    Public Sub I3_完成关闭已完成页()
+    Public Sub 完成关闭已完成页()
         Dim 完成页 As New 向导.已完成
         完成页.Show()
         完成页.Button完成.PerformClick()

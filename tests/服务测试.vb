@@ -1,6 +1,6 @@
 Imports 服务 = AlriTia.桌面壁纸自动更换.桌面壁纸自动更换服务
 
-' Jobs V1-V4 of the service, through the service class as mono-service joins it.
+' The service's jobs, through the service class as mono-service joins it.
 Public Class 服务测试
     Implements IDisposable
 
@@ -36,7 +36,7 @@ Public Class 服务测试
     End Sub
 
     <Fact>
-    Public Sub V1_启动时找到设置程序并保存()
+    Public Sub 启动时找到设置程序并保存()
         服务实例.启动()
         Dim 配置 As New Xml.XmlDocument
         配置.Load(Path.Combine(程序目录, "ServiceConfig.xml"))
@@ -44,7 +44,7 @@ Public Class 服务测试
     End Sub
 
     <Fact>
-    Public Sub V2_网上下载一张壁纸并通过设置程序设置()
+    Public Sub 网上下载一张壁纸并通过设置程序设置()
         Dim 下载目录 As String = 临时目录()
         换图("0", 下载目录 & "/", "")
         Assert.Equal(File.ReadAllBytes(Path.Combine(网络服务.图片目录, "风景", "a.bmp")), File.ReadAllBytes(Path.Combine(下载目录, "风景", "a.bmp")))
@@ -53,7 +53,7 @@ Public Class 服务测试
     End Sub
 
     <Fact>
-    Public Sub V2_本地循环换一张壁纸()
+    Public Sub 本地循环换一张壁纸()
         Dim 循环目录 As String = 临时目录()
         File.WriteAllText(Path.Combine(循环目录, "Thumbs.db"), "")
         Dim 壁纸 As String = 写入图片(Path.Combine(循环目录, "子文件夹", "c.bmp"))
@@ -63,7 +63,7 @@ Public Class 服务测试
     End Sub
 
     <Fact>
-    Public Sub V2_关闭自动换图时不换()
+    Public Sub 关闭自动换图时不换()
         Dim 下载目录 As String = 临时目录()
         换图("0", 下载目录 & "/", "", "False")
         Assert.Empty(Directory.GetFileSystemEntries(下载目录))
@@ -73,14 +73,14 @@ Public Class 服务测试
     End Sub
 
     <Fact>
-    Public Sub V3_下载定时器启动设置程序的DownloadPicture()
+    Public Sub 下载定时器启动设置程序的DownloadPicture()
         服务实例.启动()
         私有方法(GetType(服务.桌面壁纸自动更换服务), "定时器触发").Invoke(服务实例, {Nothing, Nothing})
         Assert.True(等待(Function() 服务.Modu.网络服务.获取点对点图片代理服务器地址("测试", "测试", "127.0.0.2").Contains(My.Computer.Name & "@127.0.0.1")))
     End Sub
 
     <Fact>
-    Public Sub V4_installutil运行ProjectInstaller()
+    Public Sub installutil运行ProjectInstaller()
         Dim 目录 As String = 临时目录()
         File.Copy(GetType(服务.桌面壁纸自动更换服务).Assembly.Location, Path.Combine(目录, "桌面壁纸自动更换服务.exe"))
         ' Mono's installutil takes an argument that starts with / for a switch.

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports 设置 = AlriTia.桌面壁纸自动更换.桌面壁纸更换设置
 
-' Jobs S1-S10 of the settings program, through MainForm as the program joins it.
+' The settings program's jobs, through MainForm as the program joins it.
 Public Class 设置程序测试
     Implements IDisposable
 
@@ -34,7 +34,7 @@ Public Class 设置程序测试
     End Function
 
     <Fact>
-    Public Sub S1_启动后读取设置并更新分类列表()
+    Public Sub 启动后读取设置并更新分类列表()
         Dim 目录 As String = 复制设置程序(网络服务.地址)
         写入设置(目录, "0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""动漫"" Checked=""True"" /><Class Name=""旧分类"" Checked=""True"" />")
         写入图片(Path.Combine(目录, "Show.bmp"))
@@ -53,7 +53,7 @@ Public Class 设置程序测试
 
     ' The category list is asked for in the background; without the web service the window stays.
     <Fact>
-    Public Sub S1_网络服务不通时窗口照常打开()
+    Public Sub 网络服务不通时窗口照常打开()
         Dim 目录 As String = 复制设置程序(网络服务.地址)
         写入设置(目录, "0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""True"" />")
         网络服务.Dispose()
@@ -68,7 +68,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S1_窗口显示设置()
+    Public Sub 窗口显示设置()
         打开窗口("1", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""False"" /><Class Name=""动漫"" Checked=""True"" />")
         Assert.True(窗口.Option本地循环.Checked)
         Assert.Equal(程序目录 & "\Download\", 窗口.Text存储路径.Text)
@@ -80,7 +80,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S2_小时数只接受数字和退格()
+    Public Sub 小时数只接受数字和退格()
         Dim 按键 As MethodInfo = 私有方法(GetType(设置.MainForm), "Text小时数_KeyPress")
         For Each 字符 As Char In "a-.8" & ChrW(8)
             Dim e As New KeyPressEventArgs(字符)
@@ -90,7 +90,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S3_浏览取所选文件的文件夹()
+    Public Sub 浏览取所选文件的文件夹()
         Dim 图片 As String = 写入图片(Path.Combine(临时目录(), "选中", "x.bmp"))
         打开窗口("0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""True"" />")
         For Each 按钮 As Button In {窗口.Button浏览, 窗口.Button浏览存储路径}
@@ -114,7 +114,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S4_保存设置写入Setting_xml()
+    Public Sub 保存设置写入Setting_xml()
         打开窗口("0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""True"" /><Class Name=""动漫"" Checked=""False"" />")
         窗口.Check开关.Checked = False
         窗口.Option本地循环.Checked = True
@@ -132,7 +132,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S4_一个类别都没选时不保存()
+    Public Sub 一个类别都没选时不保存()
         打开窗口("0", "{APP}\Download\", "{APP}\Cycle", "<Class Name=""风景"" Checked=""False"" /><Class Name=""动漫"" Checked=""False"" />")
         窗口.Text小时数Web.Text = "3"
         Dim 之前 As String = File.ReadAllText(设置文件)
@@ -141,7 +141,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S5_网上下载一张壁纸并设置()
+    Public Sub 网上下载一张壁纸并设置()
         Dim 下载目录 As String = 临时目录()
         打开窗口("0", 下载目录 & "/", "", "<Class Name=""风景"" Checked=""True"" /><Class Name=""动漫"" Checked=""False"" />")
         窗口.Button立即更换.PerformClick()
@@ -152,7 +152,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S5_类别不是单个文件名时不下载()
+    Public Sub 类别不是单个文件名时不下载()
         Dim 下载目录 As String = 临时目录()
         打开窗口("0", 下载目录 & "/", "", "<Class Name=""../风景"" Checked=""True"" />")
         窗口.Button立即更换.PerformClick()
@@ -162,7 +162,7 @@ Public Class 设置程序测试
 
     ' 坏's one picture is a link to nothing, so the web service names it and 下载壁纸 fails.
     <Fact>
-    Public Sub S5_下载失败时不写文件也不设置()
+    Public Sub 下载失败时不写文件也不设置()
         Directory.CreateDirectory(Path.Combine(网络服务.图片目录, "坏"))
         Process.Start("ln", "-s /不存在.bmp """ & Path.Combine(网络服务.图片目录, "坏", "a.bmp") & """").WaitForExit()
         Dim 下载目录 As String = 临时目录()
@@ -174,7 +174,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S6_本地循环换一张壁纸()
+    Public Sub 本地循环换一张壁纸()
         Dim 循环目录 As String = 临时目录()
         File.WriteAllText(Path.Combine(循环目录, "Thumbs.db"), "")
         Dim 壁纸 As String = 写入图片(Path.Combine(循环目录, "子文件夹", "c.bmp"))
@@ -184,7 +184,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S7_取消本次更换恢复原壁纸()
+    Public Sub 取消本次更换恢复原壁纸()
         Dim 原壁纸 As String = 写入图片(Path.Combine(程序目录, "ShowOri.bmp"))
         File.WriteAllText(Path.Combine(程序目录, "Show.bmp"), "")
         窗口.Show()
@@ -194,14 +194,14 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S8_关闭窗口()
+    Public Sub 关闭窗口()
         窗口.Show()
         窗口.Button取消.PerformClick()
         Assert.True(窗口.IsDisposed)
     End Sub
 
     <Fact>
-    Public Sub S9_DownloadPicture向网络服务报到后退出()
+    Public Sub DownloadPicture向网络服务报到后退出()
         Dim 目录 As String = 复制设置程序(网络服务.地址)
         运行(Path.Combine(目录, "桌面壁纸更换设置.exe"), "DownloadPicture")
         Assert.False(File.Exists(Path.Combine(目录, "log.txt")))
@@ -209,7 +209,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S9_DownloadPicture失败时写日志()
+    Public Sub DownloadPicture失败时写日志()
         Dim 目录 As String = 复制设置程序(网络服务.地址)
         网络服务.Dispose()
         运行(Path.Combine(目录, "桌面壁纸更换设置.exe"), "DownloadPicture")
@@ -217,7 +217,7 @@ Public Class 设置程序测试
     End Sub
 
     <Fact>
-    Public Sub S10_SetDesktopImage设置壁纸后退出()
+    Public Sub SetDesktopImage设置壁纸后退出()
         Dim 壁纸 As String = 写入图片(Path.Combine(临时目录(), "d.bmp"))
         运行(Path.Combine(程序目录, "桌面壁纸更换设置.exe"), "SetDesktopImage """ & 壁纸 & """")
         Assert.Equal(壁纸, 读取壁纸记录())
