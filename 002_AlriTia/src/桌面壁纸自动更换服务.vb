@@ -147,7 +147,7 @@ Public Class 桌面壁纸自动更换服务
             Else
                 小时 = CInt(Val(设置文档.DocumentElement.GetAttribute("TimeFromLocal")))
             End If
-            If Abs(Now.Ticks - DateTime.Parse(设置文档.DocumentElement.GetAttribute("LastChangeTime")).Ticks) > CLng(小时) * 3600 * 10000000 Then
+            If Abs(Now.Ticks - DateTime.Parse(设置文档.DocumentElement.GetAttribute("LastChangeTime")).Ticks) > 小时 * TimeSpan.TicksPerHour Then
                 图片定时器.Interval = 5 * 60 * 1000
             Else
                 图片定时器.Interval = 60 * 60 * 1000
